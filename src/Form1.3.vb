@@ -83,7 +83,8 @@ Partial Public Class Form1
         mastervolume.Value = 100 - masterleft
         mastervolume.Value = 100 - masterright
 
-        player.SetCallbackFunc(AddressOf CallbackFunc, TCallbackMessage.MsgEnterVolumeSlideAsync Or TCallbackMessage.MsgExitVolumeSlideAsync Or TCallbackMessage.MsgStreamBufferDoneAsync Or TCallbackMessage.MsgNextSongAsync, 0)
+        CallbackFunc = New TCallbackFunc(AddressOf PlayerCallbackFunc)
+        player.SetCallbackFunc(CallbackFunc, TCallbackMessage.MsgEnterVolumeSlideAsync Or TCallbackMessage.MsgExitVolumeSlideAsync Or TCallbackMessage.MsgStreamBufferDoneAsync Or TCallbackMessage.MsgNextSongAsync, 0)
 
 
 
@@ -252,6 +253,26 @@ Partial Public Class Form1
         End If
 
     End Sub
+
+    ''' <summary>
+    ''' Receives the four messages subscribed in Form1_Load. The player calls it on its own thread,
+    ''' so it only sets fields. A volume slide blocks the slider handlers until it ends.
+    ''' </summary>
+    Private Function PlayerCallbackFunc(ByVal user_data As Integer, ByVal msg As TCallbackMessage, ByVal param1 As UInteger, ByVal param2 As UInteger) As Integer
+        Select Case msg
+            Case TCallbackMessage.MsgEnterVolumeSlideAsync
+                BlockSlideLeft = True
+                BlockSlideRight = True
+            Case TCallbackMessage.MsgExitVolumeSlideAsync
+                BlockSlideLeft = False
+                BlockSlideRight = False
+            Case TCallbackMessage.MsgStreamBufferDoneAsync
+                BufferCounter = BufferCounter + 1
+            Case TCallbackMessage.MsgNextSongAsync
+                NextSong = True
+        End Select
+        Return 0
+    End Function
 
     Private Function RandomNumber(ByVal min As Integer, ByVal max As Integer) As Integer
 
