@@ -70,12 +70,12 @@ Partial Public Class Form1
         SkinOb.LoadSkinFromFile(data_directory + "\" & "Primus_Pilus.skf")
 
         ' program_directory keeps the install root. data_directory and tanpura_directory both
-        ' become the data subfolder.
+        ' become the data subfolder, ending with the system's separator so that pictures load too.
         program_directory = data_directory
         SkinOb.ApplySkin()
-        tanpura_directory = Path.Combine(data_directory, "data\")
+        tanpura_directory = Path.Combine(data_directory, "data" & Path.DirectorySeparatorChar)
 
-        data_directory = Path.Combine(data_directory, "data\")
+        data_directory = Path.Combine(data_directory, "data" & Path.DirectorySeparatorChar)
         player.GetMasterVolume(masterleft, masterright)
 
         ' The scrollbar is inverted, with the top meaning loud. A master volume of 80 puts the bar
@@ -166,6 +166,9 @@ Partial Public Class Form1
         End If
         ' The preset boxes are always filled from loop files, whatever mode the main list is in.
         Dim fileEntries2 As String() = Directory.GetFiles(data_directory, "-Loops*.*")
+        ' Sorted so that each instrument's files come back next to each other on every file system.
+        Array.Sort(fileEntries)
+        Array.Sort(fileEntries2)
         Dim upperbound1 As Integer = fileEntries.GetUpperBound(0)
         Dim upperbound2 As Integer = fileEntries2.GetUpperBound(0)
 

@@ -1,0 +1,129 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Microsoft.Win32
+Imports GalraRo.libwmp3x_player
+Imports GalraRo.libZPlay
+
+<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs Form1 behind the licence check: the process has its own registry folder that holds only
+''' InstallPath, pointing at a new install folder with a copy of the fixtures in data. Each message
+''' box is answered and its text recorded; the close that the licence refusal asks for is
+''' cancelled.
+''' </summary>
+Public Class Harness
+    Implements IDisposable
+
+    Public Const LicenceRefusal As String = "This copy of GalraRo Trial is not licensed copy"
+    Private Shared ReadOnly registryFolder As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "registry")
+
+    Public ReadOnly InstallFolder As String
+    Public ReadOnly DataFolder As String
+    Public ReadOnly Messages As New List(Of String)
+    ''' <summary>How a message box is answered, from its text.</summary>
+    Public Answer As Func(Of String, DialogResult) = Function(text) DialogResult.OK
+    Public Form As Form1
+    Private ReadOnly answerer As New System.Windows.Forms.Timer
+    Private refusals As Integer
+
+    Shared Sub New()
+        ' Read by Mono at the first registry access, so it is set before any.
+        Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", registryFolder)
+    End Sub
+
+    Public Sub New(Optional ByVal withInstallPath As Boolean = True)
+        InstallFolder = Path.Combine(Path.GetTempPath(), "galraro" & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
+        DataFolder = Path.Combine(InstallFolder, "data") & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(DataFolder)
+        For Each fixture As String In Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data"))
+            File.Copy(fixture, Path.Combine(DataFolder, Path.GetFileName(fixture)))
+        Next
+        Registry.LocalMachine.DeleteSubKeyTree("Software\DRARIRA", False)
+        If withInstallPath Then
+            Registry.LocalMachine.CreateSubKey("Software\DRARIRA\INSTALLATION").SetValue("InstallPath", InstallFolder)
+        End If
+        SetCommandLine()
+        AddHandler answerer.Tick, AddressOf AnswerMessageBoxes
+        answerer.Interval = 10
+        answerer.Start()
+    End Sub
+
+    ''' <summary>The arguments that My.Application.CommandLineArgs gives, as the start hands them on.</summary>
+    Public Shared Sub SetCommandLine(ByVal ParamArray args As String())
+        Dim myProject As Type = GetType(Form1).Assembly.GetType("GalraRo.libwmp3x_player.My.MyProject")
+        Dim application As Object = myProject.GetProperty("Application", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        application.GetType().GetProperty("InternalCommandLine", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(application, Array.AsReadOnly(args))
+    End Sub
+
+    ''' <summary>Shows a new Form1, cancelling the close that a licence refusal asks for.</summary>
+    Public Function Show() As Form1
+        Form = CType(Activator.CreateInstance(GetType(Form1), True), Form1)
+        AddHandler Form.FormClosing, AddressOf CancelRefusalClose
+        Form.Show()
+        Pump(300)
+        Return Form
+    End Function
+
+    Private Sub CancelRefusalClose(ByVal sender As Object, ByVal e As FormClosingEventArgs)
+        If refusals > 0 Then
+            refusals -= 1
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub AnswerMessageBoxes(ByVal sender As Object, ByVal e As EventArgs)
+        For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If open.GetType().Name = "MessageBoxForm" AndAlso open.Visible Then
+                Dim text As String = CStr(open.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(open))
+                Messages.Add(text)
+                If text.StartsWith(LicenceRefusal) Then refusals += 1
+                open.DialogResult = Answer(text)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Lets the form and its timers run for the given time.</summary>
+    Public Shared Sub Pump(ByVal milliseconds As Integer)
+        Dim clock As Stopwatch = Stopwatch.StartNew()
+        While clock.ElapsedMilliseconds < milliseconds
+            Application.DoEvents()
+            Thread.Sleep(5)
+        End While
+    End Sub
+
+    ''' <summary>Pumps messages until the condition holds, at most ten seconds.</summary>
+    Public Shared Function WaitFor(ByVal condition As Func(Of Boolean)) As Boolean
+        Dim clock As Stopwatch = Stopwatch.StartNew()
+        While Not condition()
+            If clock.ElapsedMilliseconds > 10000 Then Return False
+            Application.DoEvents()
+            Thread.Sleep(5)
+        End While
+        Return True
+    End Function
+
+    ''' <summary>A private field of the form, such as the players.</summary>
+    Public Function Field(Of T)(ByVal name As String) As T
+        Return CType(GetType(Form1).GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(Form), T)
+    End Function
+
+    Public ReadOnly Property Player As ZPlay
+        Get
+            Return Field(Of ZPlay)("player")
+        End Get
+    End Property
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Form IsNot Nothing AndAlso Not Form.IsDisposed Then
+            refusals = 0
+            Form.Close()
+            Pump(50)
+        End If
+        answerer.Dispose()
+        Directory.Delete(InstallFolder, True)
+    End Sub
+
+End Class
