@@ -97,25 +97,6 @@ Partial Public Class Form1
         End If
 
 
-        ' A file passed on the command line is opened and played right away.
-        If My.Application.CommandLineArgs.Count <> 0 Then
-
-            player.Close()
-            If LoadMode = 0 Then
-                If Not player.OpenFile(My.Application.CommandLineArgs(0), TStreamFormat.sfAutodetect) Then
-                    MessageBox.Show(player.GetError(), String.Empty, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                End If
-
-            End If
-
-
-            showinfo()
-
-            player.StartPlayback()
-
-        End If
-
-
         ' End of changes to remove hindustani and carnatic loopbox from the form
         Buttonplay.Enabled = False
 
@@ -252,6 +233,25 @@ Partial Public Class Form1
 
         If load_default_settings = 1 Then
             DefaultSettingsLoad()
+
+        End If
+
+        ' A file passed on the command line is opened and played right away. This comes last, so
+        ' that the StopPlayback of the listing above does not stop it.
+        If My.Application.CommandLineArgs.Count <> 0 Then
+
+            player.Close()
+            If LoadMode = 0 Then
+                If Not player.OpenFile(My.Application.CommandLineArgs(0), TStreamFormat.sfAutodetect) Then
+                    MessageBox.Show(player.GetError(), String.Empty, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                End If
+
+            End If
+
+
+            showinfo()
+
+            player.StartPlayback()
 
         End If
 

@@ -26,6 +26,9 @@ Public Class Harness
     ''' <summary>How a message box is answered, from its text.</summary>
     Public Answer As Func(Of String, DialogResult) = Function(text) DialogResult.OK
     Public Form As Form1
+    ''' <summary>What the player stand-ins say would be heard, one line each.</summary>
+    Public ReadOnly Heard As New StringWriter
+    Private ReadOnly standardOutput As TextWriter = Console.Out
     Private ReadOnly answerer As New System.Windows.Forms.Timer
     Private refusals As Integer
 
@@ -46,6 +49,7 @@ Public Class Harness
             Registry.LocalMachine.CreateSubKey("Software\DRARIRA\INSTALLATION").SetValue("InstallPath", InstallFolder)
         End If
         SetCommandLine()
+        Console.SetOut(TextWriter.Synchronized(Heard))
         AddHandler answerer.Tick, AddressOf AnswerMessageBoxes
         answerer.Interval = 10
         answerer.Start()
@@ -116,6 +120,46 @@ Public Class Harness
         End Get
     End Property
 
+    Public ReadOnly Property PlayerTanpura As ZPlay
+        Get
+            Return Field(Of ZPlay)("playerTanpura")
+        End Get
+    End Property
+
+    ''' <summary>Picks an instrument, then its first taal and raag where they are given.</summary>
+    Public Sub Choose(ByVal instrument As String, Optional ByVal taal As String = Nothing, Optional ByVal raag As String = Nothing)
+        Form.VocalInstrumentSelectBox.SelectedItem = instrument
+        If taal IsNot Nothing Then Form.TaalSelectBox.SelectedItem = taal
+        If raag IsNot Nothing Then Form.RaagSelectBox.SelectedItem = raag
+        Pump(100)
+    End Sub
+
+    ''' <summary>The lines heard since the last call.</summary>
+    Public Function HeardNow() As String()
+        Dim lines As String() = Heard.ToString().Split({Environment.NewLine}, StringSplitOptions.RemoveEmptyEntries)
+        Heard.GetStringBuilder().Clear()
+        Return lines
+    End Function
+
+    Public Shared Function Length(ByVal zplay As ZPlay) As UInteger
+        Dim info As New TStreamInfo
+        zplay.GetStreamInfo(info)
+        Return info.Length.ms
+    End Function
+
+    Public Shared Function Position(ByVal zplay As ZPlay) As UInteger
+        Dim time As New TStreamTime
+        zplay.GetPosition(time)
+        Return time.ms
+    End Function
+
+    ''' <summary>Cycles of the running loop still to play.</summary>
+    Public Shared Function Loops(ByVal zplay As ZPlay) As UInteger
+        Dim status As New TStreamStatus
+        zplay.GetStatus(status)
+        Return status.nLoop
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         If Form IsNot Nothing AndAlso Not Form.IsDisposed Then
             refusals = 0
@@ -123,6 +167,7 @@ Public Class Harness
             Pump(50)
         End If
         answerer.Dispose()
+        Console.SetOut(standardOutput)
         Directory.Delete(InstallFolder, True)
     End Sub
 
