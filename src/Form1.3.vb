@@ -328,7 +328,8 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-
+        ' OpenFileDialog1_FileOk opens and plays the chosen song.
+        OpenFileDialog1.ShowDialog()
 
     End Sub
 

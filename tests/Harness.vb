@@ -25,6 +25,12 @@ Public Class Harness
     Public ReadOnly Messages As New List(Of String)
     ''' <summary>How a message box is answered, from its text.</summary>
     Public Answer As Func(Of String, DialogResult) = Function(text) DialogResult.OK
+    ''' <summary>The file typed into the next file dialog before its Open or Save button is clicked.</summary>
+    Public ChooseFile As String
+    ''' <summary>The titles of the file dialogs shown.</summary>
+    Public ReadOnly Dialogs As New List(Of String)
+    Private ReadOnly answeredDialogs As New List(Of Form)
+    Private clickPending As Boolean
     Public Form As Form1
     ''' <summary>What the player stand-ins say would be heard, one line each.</summary>
     Public ReadOnly Heard As New StringWriter
@@ -85,6 +91,27 @@ Public Class Harness
                 Messages.Add(text)
                 If text.StartsWith(LicenceRefusal) Then refusals += 1
                 open.DialogResult = Answer(text)
+            ElseIf open.GetType().Name = "DialogForm" AndAlso open.Visible AndAlso Not clickPending Then
+                If Not answeredDialogs.Contains(open) Then
+                    answeredDialogs.Add(open)
+                    Dialogs.Add(open.Text)
+                End If
+                ' Typed and clicked after this tick, again on later ticks until the dialog closes,
+                ' so that a dialog still setting itself up and the message boxes it raises are
+                ' answered too.
+                Dim dialog As Object = open.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(open)
+                Dim fileName As ComboBox = CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), ComboBox)
+                Dim fileView As ListView = CType(GetType(FileDialog).GetField("mwfFileView", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), ListView)
+                Dim click As MethodInfo = GetType(FileDialog).GetMethod("OnClickOpenSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance)
+                clickPending = True
+                open.BeginInvoke(New Action(Sub()
+                                                ' As a user would: go to the file's folder, then type its name.
+                                                fileView.GetType().GetMethod("ChangeDirectory", {GetType(Object), GetType(String)}).Invoke(fileView, {Nothing, Path.GetDirectoryName(ChooseFile)})
+                                                fileView.SelectedItems.Clear()
+                                                fileName.Text = Path.GetFileName(ChooseFile)
+                                                click.Invoke(dialog, {Nothing, EventArgs.Empty})
+                                                clickPending = False
+                                            End Sub))
             End If
         Next
     End Sub

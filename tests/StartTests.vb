@@ -11,6 +11,8 @@ Public Class StartTests
             ' cancels the close here.
             Dim main As MethodInfo = GetType(GalraRo.libwmp3x_player.Form1).Assembly.EntryPoint
             main.Invoke(Nothing, New Object() {New String() {}})
+            ' Takes up the quit message that the end of the start leaves for the next dialog.
+            Harness.Pump(100)
 
             Assert.StartsWith(Harness.LicenceRefusal, harness.Messages(0))
             Assert.All(Application.OpenForms.OfType(Of GalraRo.libwmp3x_player.Form1)(), Sub(f) Assert.True(f.IsDisposed))
