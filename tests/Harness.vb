@@ -29,7 +29,7 @@ Public Class Harness
     Public ChooseFile As String
     ''' <summary>The titles of the file dialogs shown.</summary>
     Public ReadOnly Dialogs As New List(Of String)
-    Private ReadOnly answeredDialogs As New List(Of Form)
+    Private shownDialog As Form
     Private clickPending As Boolean
     Public Form As Form1
     ''' <summary>What the player stand-ins say would be heard, one line each.</summary>
@@ -92,8 +92,8 @@ Public Class Harness
                 If text.StartsWith(LicenceRefusal) Then refusals += 1
                 open.DialogResult = Answer(text)
             ElseIf open.GetType().Name = "DialogForm" AndAlso open.Visible AndAlso Not clickPending Then
-                If Not answeredDialogs.Contains(open) Then
-                    answeredDialogs.Add(open)
+                If open IsNot shownDialog Then
+                    shownDialog = open
                     Dialogs.Add(open.Text)
                 End If
                 ' Typed and clicked after this tick, again on later ticks until the dialog closes,
