@@ -111,6 +111,9 @@ Partial Public Class Form1
         ElseIf ComboBox10.Text <> "" And ComboBox11.Text <> "" And EnablePreset2.Checked = True And RadioButton6.Checked = False And RadioButton7.Checked = False And RadioButton8.Checked = False And RadioButton27.Checked = False Then
             MsgBox("Please make all selection correct for Preset 2")
 
+        ElseIf ComboBox10.Text = "" And EnablePreset2.Checked = True And RadioButton6.Checked = False And RadioButton7.Checked = False And RadioButton8.Checked = False And RadioButton27.Checked = False Then
+            MsgBox("Please make all selection correct for Preset 2")
+
         ElseIf ((InStr(ComboBox12.Text, "Tabla") <> 0) Or (InStr(ComboBox12.Text, "Khanjira") <> 0) Or (InStr(ComboBox12.Text, "Mridangam") <> 0) Or (InStr(ComboBox12.Text, "Ghatam") <> 0)) And EnablePreset3.Checked = True And RadioButton11.Checked = False And RadioButton12.Checked = False And RadioButton15.Checked = False And RadioButton28.Checked = False Then
             MsgBox("Please make all selection correct for Preset 3")
 
@@ -118,6 +121,9 @@ Partial Public Class Form1
             MsgBox("Please make all selection correct for Preset 3")
 
         ElseIf ComboBox13.Text <> "" And ComboBox14.Text <> "" And EnablePreset3.Checked = True And RadioButton11.Checked = False And RadioButton12.Checked = False And RadioButton15.Checked = False And RadioButton28.Checked = False Then
+            MsgBox("Please make all selection correct for Preset 3")
+
+        ElseIf ComboBox13.Text = "" And EnablePreset3.Checked = True And RadioButton11.Checked = False And RadioButton12.Checked = False And RadioButton15.Checked = False And RadioButton28.Checked = False Then
             MsgBox("Please make all selection correct for Preset 3")
 
         Else
@@ -258,6 +264,9 @@ Partial Public Class Form1
                     preset1_filename_mp3 = data_directory & "-Loops-" & ComboBox6.Text & "-" & ComboBox7.Text & "-" & ComboBox8.Text & "-Slow-" & preset1_recorded_scale & "-.mp3"
                 ElseIf RadioButton2.Checked = True Then
                     preset1_filename_mp3 = data_directory & "-Loops-" & ComboBox6.Text & "-" & ComboBox7.Text & "-" & ComboBox8.Text & "-Fast-" & preset1_recorded_scale & "-.mp3"
+                Else
+                    ' Basic patterns have no Faster recording, so there is nothing to play.
+                    Exit Sub
                 End If
 
             End If
@@ -266,7 +275,7 @@ Partial Public Class Form1
             'Tempo percent calculated from loops generated in selection of scale for looping in a way that tempo is proportional to 4 beats played at a speed indicated by the user through a cycle
             tempo_percent = (((tempo_cycle_ms * totalbeats_preset1) * 100) / vscrollbar1_temp)
             'Tempo calculated in a way that total number of loops a music piece of original tempo for 4 beats should be played is determined.
-            loop_count = CDbl(TextBox6.Text) / ((tempo_percent / 1000) / 60)
+            If IsNumeric(TextBox6.Text) Then loop_count = CDbl(TextBox6.Text) / ((tempo_percent / 1000) / 60)
 
             'Ending beat should not be lesser than 1 beat
             If loop_count < 1 Then loop_count = 1
@@ -287,6 +296,7 @@ Partial Public Class Form1
 
 
             showinfo()
+            player.GetStreamInfo(stream_info)
 
             'Point an informative pointer at where the playback is happening in the sample player window
             player.GetPosition(startPosition)
@@ -354,7 +364,7 @@ Partial Public Class Form1
                         startPos.ms = CalculateStartpos(CalculateStartpos_index)
                         'Start playing the looped music
                         endPos.ms = startPos.ms + (tempo_cycle_ms * totalbeats_preset1 + loop_musicrev_delay1)
-                        player.PlayLoop(TTimeFormat.tfMillisecond, startPos, TTimeFormat.tfMillisecond, endPos, loop1, False)
+                        player.PlayLoop(TTimeFormat.tfMillisecond, startPos, TTimeFormat.tfMillisecond, endPos, loop_count, False)
                     End If
 
                     'Case 5

@@ -115,6 +115,9 @@ Partial Public Class Form1
 
                 preset2_filename_mp3 = data_directory + "-Loops-" + ComboBox9.Text + "-" + ComboBox10.Text + "-" + ComboBox11.Text + "-" + "Fast" + "-" + preset2_recorded_scale + "-" + ".mp3"
 
+            Else
+                ' Other instruments have no Faster recording, so there is nothing to play.
+                Exit Sub
             End If
         End If
 
@@ -124,9 +127,8 @@ Partial Public Class Form1
         len_ms_temp = tempo_cycle_ms * beat_number * 100 / vscrollbar2_temp
 
         ' This gives the number of loop passes: TextBox7 divided by the loop length in minutes.
-        ' 3000 ms is 0.05 min, so "5" gives 100 passes. The text is converted implicitly, so
-        ' non-numeric input throws here.
-        temp_localtempo = TextBox7.Text / (len_ms_temp / 1000.0F / 60.0F)
+        ' 3000 ms is 0.05 min, so "5" gives 100 passes. Empty or non-numeric text leaves 0.
+        If IsNumeric(TextBox7.Text) Then temp_localtempo = TextBox7.Text / (len_ms_temp / 1000.0F / 60.0F)
 
         ' Clamped so that a duration shorter than one loop still plays one full pass.
         If temp_localtempo < 1 Then temp_localtempo = 1
@@ -144,6 +146,7 @@ Partial Public Class Form1
         ' use the unscaled cycle length. Only the pass count above uses the scaled length.
         player.SetTempo(vscrollbar2_temp)
         showinfo()
+        player.GetStreamInfo(info)
 
         player.GetPosition(handle_position)
         randomNum1 = RandomNumber(1, 6)

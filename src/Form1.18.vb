@@ -68,6 +68,9 @@ Partial Public Class Form1
                     preset3_filename_mp3 = data_directory & "-Loops-" & ComboBox12.Text & "-" & ComboBox13.Text & "-" & ComboBox14.Text & "-Slow-" & preset3_recorded_scale & "-.mp3"
                 ElseIf RadioButton12.Checked = True Then
                     preset3_filename_mp3 = data_directory & "-Loops-" & ComboBox12.Text & "-" & ComboBox13.Text & "-" & ComboBox14.Text & "-Fast-" & preset3_recorded_scale & "-.mp3"
+                Else
+                    ' Other instruments have no Faster recording, so there is nothing to play.
+                    Exit Sub
                 End If
             End If
 
@@ -77,7 +80,7 @@ Partial Public Class Form1
             total_percent = CSng(((tempo_cycle_ms * no_of_beats_tempo_cycle) * 100) / vscrollbar3_temp)  ' total_percent represents correct  percentage
             ' of total time that takes tempo_cycle_ms * no_of_beats_tempo_cycle * 100
 
-            samples2play = CInt((TextBox9.Text / (total_percent / 1000 / 60)))
+            If IsNumeric(TextBox9.Text) Then samples2play = CInt((TextBox9.Text / (total_percent / 1000 / 60)))
             ' samples2play is the number of loops necessary to play
             If samples2play < 1 Then
                 samples2play = 1
@@ -91,6 +94,7 @@ Partial Public Class Form1
 
             player.SetTempo(vscrollbar3_temp)
             showinfo()
+            player.GetStreamInfo(info)
 
             player.GetPosition(dummyPos)  ' prob unnecessary here
             ' randomNum1 is refreshed before each CalculateStartpos call.

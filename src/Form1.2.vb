@@ -110,12 +110,12 @@ Partial Public Class Form1
 
         If preset_start_time_expired1 = 1 Then
 
-            If Not TextBox13.Text = "" Then
+            If IsNumeric(TextBox13.Text) Then
                 ' This converts minutes into a tick count, for example 2 minutes at a 100 ms
                 ' interval gives 1200 ticks. Assigning the result to an Integer rounds it.
                 preset_timer_stop = (CDbl(TextBox13.Text) * 60 * 1000) / Timer2.Interval
             Else
-                ' An empty box gives a target of zero ticks.
+                ' An empty or non-numeric box gives a target of zero ticks.
                 preset_timer_stop = 0 / Timer2.Interval
             End If
 

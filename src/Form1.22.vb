@@ -341,6 +341,7 @@ Partial Public Class Form1
             CSharpHighScaleButton.Checked = True
         Else
             MsgBox("Select a valid preset scale")
+            Exit Sub
         End If
         ' Only the twelve names C to B are matched here, the same set SaveToFile writes. Any other
         ' recorded name leaves VScrollBar12 unchanged, and the player is still given its current
@@ -418,10 +419,10 @@ Partial Public Class Form1
     Private Sub SaveToFile(ByVal fileName As String)
         IsFileOpen(fileName)
 
-        Dim myStream As System.IO.FileStream
-        ' FileMode.Create empties an existing file at once. Any Exit Sub below leaves the file
-        ' holding only the lines written before the failed check.
-        myStream = New System.IO.FileStream(fileName, System.IO.FileMode.Create, System.IO.FileAccess.Write)
+        Dim myStream As System.IO.MemoryStream
+        ' The lines are gathered in memory and written to the file only at the end, so any Exit
+        ' Sub below leaves an existing file as it was.
+        myStream = New System.IO.MemoryStream()
 
         Dim myReader = New StreamWriter(myStream)
 
@@ -666,14 +667,15 @@ Partial Public Class Form1
         ' InStr returns 0 when the substring is absent, so this tests whether the name contains
         ' it. The match is case-sensitive under the default Binary compare.
         If InStr(fileName, "loaddefaultsettings.txt") <> Nothing Then
-            ' The message box appears before Flush and Close, so the file stays open until the
-            ' user dismisses it.
+            ' The message box appears before the file is written, so it is written once the user
+            ' dismisses it.
             MsgBox("Presets saved to " + fileName + ". It will be loaded by default next time when GalraRo Trial is opened.")
         Else
             MsgBox("Presets saved to " + fileName + ". ")
         End If
 
         myReader.Flush()
+        File.WriteAllBytes(fileName, myStream.ToArray())
         myReader.Close()
 
     End Sub

@@ -45,6 +45,7 @@ Partial Public Class Form1
                 ' following lines are applied.
                 If ComboBox6.Text = "" Then
                     EnablePreset1.Checked = False
+                    reader.Close()
                     Exit Sub
                 Else
                     EnablePreset1.Checked = True
@@ -229,6 +230,7 @@ Partial Public Class Form1
 
                 If ComboBox12.Text = "" Then
                     EnablePreset3.Checked = False
+                    reader.Close()
                     Exit Sub
                 Else
                     EnablePreset3.Checked = True
@@ -250,11 +252,11 @@ Partial Public Class Form1
                 ElseIf line = "Preset3FastButtonChecked" Then
                     RadioButton12.Checked = True
                 ElseIf line = "Preset3MedButtonUnchecked" Then
-                    RadioButton11.Checked = True
+                    RadioButton11.Checked = False
                 ElseIf line = "Preset3MedButtonChecked" Then
                     RadioButton11.Checked = True
                 ElseIf line = "Preset3SlowButtonUnchecked" Then
-                    RadioButton15.Checked = True
+                    RadioButton15.Checked = False
                 ElseIf line = "Preset3SlowButtonChecked" Then
                     RadioButton15.Checked = True
                 End If
@@ -415,6 +417,7 @@ Partial Public Class Form1
                     ' An empty rhythm cycle stops the load before SelectBeatAndTempo gets an empty
                     ' name, and the later lines are not applied.
                     If ComboBox7.Text = "" Then
+                        reader.Close()
                         Exit Sub
                     End If
 
@@ -501,6 +504,7 @@ Partial Public Class Form1
                     End If
 
                     If ComboBox10.Text = "" Then
+                        reader.Close()
                         Exit Sub
                     End If
 
@@ -554,11 +558,11 @@ Partial Public Class Form1
                     ElseIf line = "Preset3FastButtonChecked" Then
                         RadioButton12.Checked = True
                     ElseIf line = "Preset3MedButtonUnchecked" Then
-                        RadioButton11.Checked = True
+                        RadioButton11.Checked = False
                     ElseIf line = "Preset3MedButtonChecked" Then
                         RadioButton11.Checked = True
                     ElseIf line = "Preset3SlowButtonUnchecked" Then
-                        RadioButton15.Checked = True
+                        RadioButton15.Checked = False
                     ElseIf line = "Preset3SlowButtonChecked" Then
                         RadioButton15.Checked = True
                     End If
@@ -586,6 +590,7 @@ Partial Public Class Form1
                     End If
 
                     If ComboBox13.Text = "" Then
+                        reader.Close()
                         Exit Sub
                     End If
 
@@ -790,7 +795,7 @@ Partial Public Class Form1
                     MsgBoxStyle.Exclamation, "Invalid Password")
 
             Else
-                Dim TempFile As New IO.FileInfo(data_directory & "-Tabla-Tintaal-Slow-C-.encrypt")
+                Dim TempFile As New IO.FileInfo(strOutputFile)
                 TempFile.Delete()
                 MsgBox("This file cannot be encrypted.", _
                     MsgBoxStyle.Exclamation, "Invalid File")

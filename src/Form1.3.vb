@@ -642,14 +642,14 @@ Partial Public Class Form1
                 player.GetStreamInfo(streamInfo)
                 showinfo()
                 PresetEndTime.ms = streamInfo.Length.ms
-                player.SetTempo(100)
+                player.SetTempo(vscrollbar3_temp)
 
                 player.StartPlayback()
                 If LockOn.Checked = True Then
                     TanpuraAutoTune()
                 End If
                 p4_temp = 1
-                preset_loopbox_index = 0
+                preset_loopbox_index = 3
             End If
 
         ElseIf (Position.ms >= Math.Abs(streamInfo.Length.ms - 1000) And play_intro_once = 0 And (Not (RaagSelectBox.Text = ""))) Then

@@ -10,6 +10,14 @@ Public Class TrialLockedTests
     ' Preset 1 of the settings file: intro, instrument, taal, raag, speed, scale, simple, BPM, loops.
     Private Shared ReadOnly Settings As String() = {"PresetTanpuraUnchecked", "Preset1IntroUnchecked", "Tabla", "Tintaal", "", "Preset1SlowButtonChecked", "D", "Preset1SimpleChecked", "60", "2"}
 
+    ' Presets 2 and 3 of a full settings file, preset 3 with a speed cleared.
+    Private Shared ReadOnly Presets2And3 As String() = {"Preset2IntroUnchecked", "Tabla", "Tintaal", "", "Preset2SlowButtonChecked", "D", "Preset2SimpleChecked", "60", "1", "Preset3IntroUnchecked", "Tabla", "Tintaal", "", "Preset3MedButtonUnchecked", "D", "Preset3SimpleChecked", "60", "1"}
+
+    ''' <summary>Opening the file on its own fails while the program still holds it.</summary>
+    Private Shared Sub AssertReleased(ByVal fileName As String)
+        File.Open(fileName, FileMode.Open, FileAccess.ReadWrite, FileShare.None).Close()
+    End Sub
+
     Private Shared Sub AssertPreset1Read(ByVal form As GalraRo.libwmp3x_player.Form1)
         Assert.Equal("Tabla", form.ComboBox6.Text)
         Assert.Equal("Tintaal", form.ComboBox7.Text)
@@ -67,6 +75,30 @@ Public Class TrialLockedTests
             form.Button13.PerformClick()
             Assert.Equal(2, harness.Dialogs.Count)
             AssertPreset1Read(form)
+
+            ' A speed token that clears a button leaves it cleared.
+            File.WriteAllLines(harness.DataFolder & "presets.txt", Settings.Concat(Presets2And3))
+            form.Button13.PerformClick()
+            Assert.False(form.RadioButton11.Checked)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J24_SettingsFilesStoppedAtAnEmptyLineAreReleased()
+        Using harness As New Harness()
+            Dim defaults As String = harness.DataFolder & "loaddefaultsettings.txt"
+            ' No instrument and no taal: the default load stops at the tempo line, the dialog's load
+            ' at the instrument line.
+            File.WriteAllLines(defaults, Settings.Take(2).Concat({"", ""}).Concat(Settings.Skip(4)))
+            Dim form = harness.Show()
+            AssertReleased(defaults)
+
+            File.WriteAllLines(harness.DataFolder & "presets.txt", Settings.Take(2).Concat({""}))
+            form.TabControl1.SelectedTab = form.Presets
+            form.Button13.Enabled = True
+            harness.ChooseFile = harness.DataFolder & "presets.txt"
+            form.Button13.PerformClick()
+            AssertReleased(harness.DataFolder & "presets.txt")
         End Using
     End Sub
 
@@ -96,8 +128,10 @@ Public Class TrialLockedTests
             Assert.Equal(0UI, Harness.Loops(harness.PlayerTanpura))
             Assert.False(form.TanpuraOn.Checked)
 
-            ' With every preset locked off, the sequence has nothing to play.
+            ' With every preset locked off, the sequence has nothing to play; a start time that is
+            ' not a number counts as none.
             form.SlowButton8.Checked = True
+            form.TextBox13.Text = "two"
             form.Button2.PerformClick()
             Harness.Pump(300)
             Assert.Equal(0UI, Harness.Loops(harness.Player))
