@@ -407,7 +407,7 @@ Partial Public Class Form1
             'Tempo in Millisecs (Guide)
             tempo_cycle_ms = 1250 ' Faster
 
-        ElseIf (InStr(Taal, "Chartaalsawari") <> 0) Or (InStr(Taal, "Grooves11") <> 0 And Speed = "Faster") Then
+        ElseIf (InStr(Taal, "Chartaalsawari") <> 0 And Speed = "Faster") Or (InStr(Taal, "Grooves11") <> 0 And Speed = "Faster") Then
             'beat in cycle
             beat_per_cycle = 11
 

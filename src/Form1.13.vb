@@ -210,8 +210,9 @@ Partial Public Class Form1
             ElseIf System.IO.File.Exists(data_directory & "-Loops-" & ComboBox9.Text & "-" & ComboBox10.Text & "-Faster-B-.encrypt") = True Then
                 preset2_recorded_scale = "B"
             Else
-                ' When no file matches, preset2_recorded_scale keeps its previous value, and the
-                ' tempo checks below use that value.
+                ' When no file matches, preset2_recorded_scale is cleared, so the tempo checks below
+                ' find nothing and no key is shown.
+                preset2_recorded_scale = ""
                 MsgBox("File does not exist.")
             End If
             ' The tempo buttons map as RadioButton8 Slow, RadioButton6 Med, RadioButton7 Fast and

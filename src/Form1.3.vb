@@ -746,6 +746,7 @@ Partial Public Class Form1
 
             Else
                 ' While muted, the left channel stays at 0 whatever the bar shows.
+                player.GetPlayerVolume(channel1, channel2)
                 player.SetPlayerVolume(0, channel2)
 
             End If

@@ -152,8 +152,9 @@ Partial Public Class Form1
                recorded_scale = "B"
             Else
 
-               ' When no recording is found, recorded_scale keeps the value it already had, and
-               ' every step below still uses it.
+               ' When no recording is found, recorded_scale is cleared, so no intro, scale button
+               ' or tempo button is offered below.
+               recorded_scale = ""
                MsgBox("File does not exist.")
             End If
 
@@ -205,8 +206,8 @@ Partial Public Class Form1
                VScrollBar12.Enabled = False
             End If
 
-            ' recorded_scale only ever takes these twelve values, so the low and high scale
-            ' buttons are never enabled here. For instruments, the other buttons keep whatever
+            ' recorded_scale only ever takes these twelve values or none, so the low and high
+            ' scale buttons are never enabled here. For instruments, the other buttons keep whatever
             ' state they had before.
             If recorded_scale = "C" Then
                CScaleButton.Enabled = True

@@ -111,7 +111,7 @@ Partial Public Class Form1
             End If
         Else
             ' Melody names are only built for Med, Slow and Fast. If Faster was checked, it is
-            ' cleared here, none of the branches below match, and filename is left unchanged.
+            ' cleared here, none of the branches below match, and there is nothing to play.
             FasterButton6.Enabled = False
             FasterButton6.Checked = False
             If (MedButton9.Checked = True) Then
@@ -122,6 +122,8 @@ Partial Public Class Form1
                 filename = data_directory + "-" + Loop_Composition_State + "-" + VocalInstrumentSelectBox.Text + "-" + TaalSelectBox.Text + "-" + RaagSelectBox.Text + "-Slow-" + recorded_scale + "-.mp3"
             ElseIf (FastButton7.Checked = True) Then
                 filename = data_directory + "-" + Loop_Composition_State + "-" + VocalInstrumentSelectBox.Text + "-" + TaalSelectBox.Text + "-" + RaagSelectBox.Text + "-Fast-" + recorded_scale + "-.mp3"
+            Else
+                Exit Sub
             End If
         End If
 

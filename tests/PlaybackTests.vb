@@ -117,6 +117,8 @@ Public Class PlaybackTests
     <Fact>
     Public Sub J7_EachSpeedDecryptsAndLoopsItsRecording()
         Using harness As New Harness()
+            ' A Faster file named like percussion offers Faster to the voice, which has none.
+            File.WriteAllText(harness.DataFolder & "-Loops-VocalMale-Tintaal-Faster-C-.encrypt", "")
             Dim form = harness.Show()
             harness.Choose("VocalMale", "Tintaal", "Yaman")
 
@@ -134,6 +136,10 @@ Public Class PlaybackTests
             Assert.InRange(Harness.Length(harness.Player), 4900UI, 5100UI)
             Assert.Equal("120", form.Tempo.Text)
             Assert.Equal(5, form.ProgressBar1.Maximum)
+
+            form.FasterButton6.Checked = True
+            Assert.Equal(0UI, Harness.Length(harness.Player))
+            Assert.False(form.FasterButton6.Checked)
 
             harness.Choose("Tabla", "Tintaal")
             form.FasterButton6.Checked = True
