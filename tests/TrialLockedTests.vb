@@ -93,12 +93,13 @@ Public Class TrialLockedTests
             Dim form = harness.Show()
             AssertReleased(defaults)
 
-            File.WriteAllLines(harness.DataFolder & "presets.txt", Settings.Take(2).Concat({""}))
+            Dim presets As String = harness.DataFolder & "presets.txt"
+            File.WriteAllLines(presets, Settings.Take(2).Concat({""}))
             form.TabControl1.SelectedTab = form.Presets
             form.Button13.Enabled = True
-            harness.ChooseFile = harness.DataFolder & "presets.txt"
+            harness.ChooseFile = presets
             form.Button13.PerformClick()
-            AssertReleased(harness.DataFolder & "presets.txt")
+            AssertReleased(presets)
         End Using
     End Sub
 
