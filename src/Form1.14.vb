@@ -21,14 +21,14 @@ Partial Public Class Form1
         RadioButton15.Checked = False
         RadioButton28.Checked = False
         Dim x As Integer
-        Dim maatra As Integer
+        Dim taal_files_count As Integer
         Dim taal_files_read() As String = {}
-        Dim tauranga_files_read() As String = {}
-        Dim English_brackets() As String = {}
+        Dim taal_files_packed() As String = {}
+        Dim taal_files_list() As String = {}
         ' Both arrays get one slot per preset row, the most that can match. teststring3_preset
         ' must be assigned, and every row must reach index 3, before this handler runs.
         ReDim taal_files_read(teststring3_preset.GetUpperBound(0))
-        ReDim tauranga_files_read(teststring3_preset.GetUpperBound(0))
+        ReDim taal_files_packed(teststring3_preset.GetUpperBound(0))
         For x = 0 To teststring3_preset.GetUpperBound(0)
             ' Only rows whose column 2 equals the selected cycle contribute. Their column 3 is the
             ' loop name.
@@ -40,15 +40,15 @@ Partial Public Class Form1
             ' StrComp treats Nothing as an empty string, so slots the first loop left unset are
             ' skipped. The compaction keeps row order.
             If StrComp(taal_files_read(x), "") <> 0 Then
-                tauranga_files_read(maatra) = taal_files_read(x)
-                maatra = maatra + 1
+                taal_files_packed(taal_files_count) = taal_files_read(x)
+                taal_files_count = taal_files_count + 1
             End If
         Next x
-        ' If no row matched, maatra is still 0 and this makes an empty array, so the list stays
-        ' empty in the non-percussion branch.
-        ReDim English_brackets(maatra - 1)
-        For x = 0 To maatra - 1
-            English_brackets(x) = tauranga_files_read(x)
+        ' If no row matched, taal_files_count is still 0 and this makes an empty array, so the
+        ' list stays empty in the non-percussion branch.
+        ReDim taal_files_list(taal_files_count - 1)
+        For x = 0 To taal_files_count - 1
+            taal_files_list(x) = taal_files_packed(x)
         Next x
 
         ' InStr returns 0 when the word is absent, so any instrument name containing one of these
@@ -224,7 +224,7 @@ Partial Public Class Form1
         Else
             RadioButton28.Enabled = False
             ComboBox14.Enabled = True
-            For Each item As String In English_brackets
+            For Each item As String In taal_files_list
                 ' The same loop name can appear in several rows, and Contains keeps each name
                 ' once. The list was cleared at the top, so it holds only this cycle's names.
                 If Not ComboBox14.Items.Contains(item) Then
