@@ -20,7 +20,7 @@ Public Class MenuAndDocumentTests
     End Function
 
     <Fact>
-    Public Sub J19_DocumentsListTheArticlesAndHandTheChosenPdfToTheBrowser()
+    Public Sub DocumentsListTheArticlesAndHandTheChosenPdfToTheBrowser()
         Using harness As New Harness()
             Dim form = harness.Show()
             form.Button7.PerformClick()
@@ -43,7 +43,7 @@ Public Class MenuAndDocumentTests
     End Sub
 
     <Fact>
-    Public Sub J20_UserGuideShowsTheDocsTab()
+    Public Sub UserGuideShowsTheDocsTab()
         Using harness As New Harness()
             Dim form = harness.Show()
             form.Help.PerformClick()
@@ -54,7 +54,7 @@ Public Class MenuAndDocumentTests
     End Sub
 
     <Fact>
-    Public Sub J21_AboutShowsTheShortMessageWithoutProductKey()
+    Public Sub AboutShowsTheShortMessageWithoutProductKey()
         Using harness As New Harness()
             Dim form = harness.Show()
             form.AboutToolStripMenuItem1.PerformClick()
@@ -64,7 +64,7 @@ Public Class MenuAndDocumentTests
     End Sub
 
     <Fact>
-    Public Sub J22_WebsiteReachesTheExplorerStandIn()
+    Public Sub WebsiteReachesTheExplorerStandIn()
         Using harness As New Harness()
             Dim form = harness.Show()
             Dim said As String = Path.Combine(harness.InstallFolder, "explorer.txt")
@@ -82,7 +82,7 @@ Public Class MenuAndDocumentTests
     End Sub
 
     <Fact>
-    Public Sub J23_ExitAsksAndYesClosesWithoutTheTrialMessage()
+    Public Sub ExitAsksAndYesClosesWithoutTheTrialMessage()
         Using harness As New Harness()
             Dim form = harness.Show()
             harness.Choose("Tabla", "Tintaal")
@@ -103,7 +103,7 @@ Public Class MenuAndDocumentTests
     End Sub
 
     <Fact>
-    Public Sub J23_ClosingTheWindowDeletesTheMp3sAndShowsTheTrialMessage()
+    Public Sub ClosingTheWindowDeletesTheMp3sAndShowsTheTrialMessage()
         Using harness As New Harness()
             Dim form = harness.Show()
             harness.Choose("VocalMale", "Tintaal", "Yaman")

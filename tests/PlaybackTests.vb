@@ -13,7 +13,7 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub J3_SongOnTheCommandLineIsOpenedAndPlayed()
+    Public Sub SongOnTheCommandLineIsOpenedAndPlayed()
         Using harness As New Harness()
             Harness.SetCommandLine(Song)
             harness.Show()
@@ -24,7 +24,7 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub J3_UnreadableSongShowsThePlayersError()
+    Public Sub UnreadableSongShowsThePlayersError()
         Using harness As New Harness()
             Dim bad As String = Path.Combine(harness.InstallFolder, "bad.mp3")
             File.WriteAllText(bad, "not a song")
@@ -37,7 +37,7 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub J4_ChoosingAnInstrumentListsItsTaalsAndShowsItsPicture()
+    Public Sub ChoosingAnInstrumentListsItsTaalsAndShowsItsPicture()
         Using harness As New Harness()
             Dim form = harness.Show()
             harness.Choose("VocalMale")
@@ -54,7 +54,7 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub J5_ChoosingATaalListsRaagsOrFindsThePercussionScale()
+    Public Sub ChoosingATaalListsRaagsOrFindsThePercussionScale()
         Using harness As New Harness()
             Dim form = harness.Show()
             harness.Choose("VocalMale", "Tintaal")
@@ -74,7 +74,7 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub J5_PercussionTaalWithoutRecordingSaysFileDoesNotExist()
+    Public Sub PercussionTaalWithoutRecordingSaysFileDoesNotExist()
         Using harness As New Harness()
             File.WriteAllText(Path.Combine(harness.DataFolder, "-Loops-Tabla-Keherwa-Slow-D-.mp3"), "")
             Dim form = harness.Show()
@@ -86,7 +86,7 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub J6_ChoosingARaagFindsTheRecordedScaleAndOffersTheIntro()
+    Public Sub ChoosingARaagFindsTheRecordedScaleAndOffersTheIntro()
         Using harness As New Harness()
             Dim form = harness.Show()
             harness.Choose("VocalMale", "Tintaal", "Yaman")
@@ -103,7 +103,7 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub J6_RaagWithoutIntroDoesNotOfferIt()
+    Public Sub RaagWithoutIntroDoesNotOfferIt()
         Using harness As New Harness()
             File.Delete(harness.DataFolder & "-Loops-VocalMale-Tintaal-Yaman-intro-C-.encrypt")
             Dim form = harness.Show()
@@ -115,7 +115,7 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub J7_EachSpeedDecryptsAndLoopsItsRecording()
+    Public Sub EachSpeedDecryptsAndLoopsItsRecording()
         Using harness As New Harness()
             ' A Faster file named like percussion offers Faster to the voice, which has none.
             File.WriteAllText(harness.DataFolder & "-Loops-VocalMale-Tintaal-Faster-C-.encrypt", "")
@@ -151,7 +151,7 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub J8_J9_PlayPlaysTheSelectionAndStopStops()
+    Public Sub PlayPlaysTheSelectionAndStopStops()
         Using harness As New Harness()
             Dim form = harness.Show()
             harness.Choose("Tabla", "Tintaal")
@@ -176,7 +176,7 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub J10_IntroPlaysThenTheLoopAtItsEndOrAtOnceAfterF1()
+    Public Sub IntroPlaysThenTheLoopAtItsEndOrAtOnceAfterF1()
         Using harness As New Harness()
             Dim form = harness.Show()
             harness.Choose("VocalMale", "Tintaal", "Yaman")
@@ -198,7 +198,7 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub J11_TempoIsSetWithinTheClampsAndShownInBpm()
+    Public Sub TempoIsSetWithinTheClampsAndShownInBpm()
         Using harness As New Harness()
             Dim form = harness.Show()
             harness.Choose("Tabla", "Tintaal")
@@ -224,7 +224,7 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub J12_J13_KeyButtonsAndPitchSliderSetThePitch()
+    Public Sub KeyButtonsAndPitchSliderSetThePitch()
         Using harness As New Harness()
             Dim form = harness.Show()
             harness.Choose("Tabla", "Tintaal")
@@ -248,7 +248,7 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub J14_VolumesReachThePlayerEachSideKeepingTheOther()
+    Public Sub VolumesReachThePlayerEachSideKeepingTheOther()
         Using harness As New Harness()
             Dim form = harness.Show()
             Dim left, right As Integer
@@ -267,7 +267,7 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub J15_MetersAndProgressFollowTheSound()
+    Public Sub MetersAndProgressFollowTheSound()
         Using harness As New Harness()
             Dim form = harness.Show()
             harness.Choose("Tabla", "Tintaal")
@@ -287,7 +287,7 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub J16_MusicPlayerControlsActOnThePlayer()
+    Public Sub MusicPlayerControlsActOnThePlayer()
         Using harness As New Harness()
             Harness.SetCommandLine(Song)
             Dim form = harness.Show()
@@ -315,7 +315,7 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub J18_TanpuraLoopsOnItsOwnPlayerTunedAndLocked()
+    Public Sub TanpuraLoopsOnItsOwnPlayerTunedAndLocked()
         Using harness As New Harness()
             Dim form = harness.Show()
             harness.Choose("Tabla", "Tintaal")

@@ -5,7 +5,7 @@ Imports Xunit
 Public Class StartTests
 
     <Fact>
-    Public Sub J1_StartWithoutLicenceShowsTheLicenceMessageAndCloses()
+    Public Sub StartWithoutLicenceShowsTheLicenceMessageAndCloses()
         Using harness As New Harness()
             ' The program's own start: Main runs My.Application, whose main form is Form1. Nothing
             ' cancels the close here.
@@ -20,7 +20,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub J2_StartBehindTheCheckListsTheInstrumentsOfTheLoopFiles()
+    Public Sub StartBehindTheCheckListsTheInstrumentsOfTheLoopFiles()
         Using harness As New Harness()
             Dim form = harness.Show()
 
@@ -34,7 +34,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub J2_StartWithoutInstallPathShowsTheSecondLicenceMessageAndStops()
+    Public Sub StartWithoutInstallPathShowsTheSecondLicenceMessageAndStops()
         Using harness As New Harness(withInstallPath:=False)
             Dim form = harness.Show()
 

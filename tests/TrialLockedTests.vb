@@ -29,7 +29,7 @@ Public Class TrialLockedTests
     End Sub
 
     <Fact>
-    Public Sub J17_OpenShowsTheDialogAndPlaysTheChosenSong()
+    Public Sub OpenShowsTheDialogAndPlaysTheChosenSong()
         Using harness As New Harness()
             Dim form = harness.Show()
             Assert.False(form.Button1.Enabled)
@@ -48,7 +48,7 @@ Public Class TrialLockedTests
     End Sub
 
     <Fact>
-    Public Sub J24_PresetsAreSavedAndReadBackBehindTheirLocks()
+    Public Sub PresetsAreSavedAndReadBackBehindTheirLocks()
         Using harness As New Harness()
             File.WriteAllLines(harness.DataFolder & "loaddefaultsettings.txt", Settings)
             Dim form = harness.Show()
@@ -84,7 +84,7 @@ Public Class TrialLockedTests
     End Sub
 
     <Fact>
-    Public Sub J24_SettingsFilesStoppedAtAnEmptyLineAreReleased()
+    Public Sub SettingsFilesStoppedAtAnEmptyLineAreReleased()
         Using harness As New Harness()
             Dim defaults As String = harness.DataFolder & "loaddefaultsettings.txt"
             ' No instrument and no taal: the default load stops at the tempo line, the dialog's load
@@ -104,7 +104,7 @@ Public Class TrialLockedTests
     End Sub
 
     <Fact>
-    Public Sub J24_PresetButtonsPauseResumeAndStopBehindTheirLocks()
+    Public Sub PresetButtonsPauseResumeAndStopBehindTheirLocks()
         Using harness As New Harness()
             Dim form = harness.Show()
             harness.Choose("Tabla", "Tintaal")
@@ -141,7 +141,7 @@ Public Class TrialLockedTests
     End Sub
 
     <Fact>
-    Public Sub J25_ListingSwitchesBetweenLoopsAndCompositions()
+    Public Sub ListingSwitchesBetweenLoopsAndCompositions()
         Using harness As New Harness()
             File.WriteAllText(harness.DataFolder & "-Compositions-Sitar-Tintaal-Yaman-Slow-C-.encrypt", "")
             Dim form = harness.Show()
@@ -158,7 +158,7 @@ Public Class TrialLockedTests
     End Sub
 
     <Fact>
-    Public Sub J26_VariationLoopStartsWhereCalculateStartposSays()
+    Public Sub VariationLoopStartsWhereCalculateStartposSays()
         Using harness As New Harness()
             Dim form = harness.Show()
             harness.Choose("Tabla", "Dadra")
